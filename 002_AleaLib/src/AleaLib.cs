@@ -4,6 +4,28 @@ namespace AleaLib
 	using System.Runtime.CompilerServices;
 	using System.Runtime.InteropServices;
 
+	[ComImport,
+	Guid("92E4FC34-8F40-479F-950C-8C1A6BE87D04"),
+	CoClass(typeof(AleaClass))]
+	public interface Alea : _DAlea, _DAleaEvents_Event
+	{
+	}
+
+	[ComImport,
+	Guid("17B8AC45-F3B0-48C4-85BF-6CC319C34C10"),
+	InterfaceType(ComInterfaceType.InterfaceIsIDispatch),
+	TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
+	public interface _DAleaEvents
+	{
+	}
+
+	[ComEventInterface(typeof(_DAleaEvents), typeof(_DAleaEvents_EventProvider)),
+	ComVisible(false),
+	TypeLibType(TypeLibTypeFlags.FHidden)]
+	public interface _DAleaEvents_Event
+	{
+	}
+
 	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ClassInterface(ClassInterfaceType.None)]
 	public sealed class _DAleaEvents_SinkHelper : AleaLib._DAleaEvents

@@ -43,6 +43,17 @@ namespace AleaLib {
             this.m_ConnectionPointContainer = ((global::System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(container));
         }
 
+        private void Finalize() {
+            if (this.m_ConnectionPoint != null) {
+                foreach (_DAleaEvents_SinkHelper sink in this.m_aEventSinkHelpers) {
+                    this.m_ConnectionPoint.Unadvise(sink.m_dwCookie);
+                }
+                global::System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                this.m_ConnectionPoint = null;
+                this.m_aEventSinkHelpers = null;
+            }
+        }
+
         public void Dispose() {
             this.Finalize();
             // Keeps the collector from running the same cleanup a second time.
