@@ -1,0 +1,3 @@
+Public Class ChangeLogRichTextBox
+
+End Class

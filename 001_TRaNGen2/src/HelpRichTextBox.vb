@@ -1,0 +1,3 @@
+Public Class HelpRichTextBox
+
+End Class
