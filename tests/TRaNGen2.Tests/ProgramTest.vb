@@ -1,0 +1,57 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests of the program share: its start as My.MyApplication makes it, settings and
+''' registry kept in a folder of the test run's own, and answers to the modal windows it opens.
+''' </summary>
+Public MustInherit Class ProgramTest
+
+    ''' <summary>The test run's own folder, for settings, registry and written files.</summary>
+    Protected Shared ReadOnly RunFolder As String = Path.Combine(Path.GetTempPath(), "TRaNGen2.Tests." & Guid.NewGuid().ToString("N"))
+
+    Shared Sub New()
+        Directory.CreateDirectory(RunFolder)
+        ' Mono keeps My.Settings under XDG_DATA_HOME and the registry under MONO_REGISTRY_PATH.
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(RunFolder, "settings"))
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(RunFolder, "registry"))
+        ' Creating My.Application registers its Resolver, which loads ProgressBars.dll from the
+        ' exe's resource, as at the program's start.
+        Dim application As Object = Global.TRaNGen2.My.MyProject.Application
+    End Sub
+
+    ''' <summary>
+    ''' Runs action, which opens a modal window; a timer that the window's loop runs closes it with
+    ''' answer and hands it back.
+    ''' </summary>
+    Protected Shared Function WhileModal(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As Form
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim shown As Form = Nothing
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each open As Form In Application.OpenForms
+                        If open.Modal AndAlso Not before.Contains(open) Then
+                            timer.Stop()
+                            shown = open
+                            open.DialogResult = answer
+                            Exit For
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            action()
+        End Using
+        Assert.NotNull(shown)
+        Return shown
+    End Function
+
+    ''' <summary>The text of the message box that action shows, answered with answer.</summary>
+    Protected Shared Function MessageOf(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As String
+        Dim box As Form = WhileModal(action, answer)
+        Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
+    End Function
+
+End Class
