@@ -620,6 +620,7 @@ Partial Public Class TRaNGen2
                         Exit Sub
                     End Try
                 Else
+                    aTimer.Stop()
                     MessageBox.Show("TRaNGen2 must be registered to use the Alea I", "Error:  ", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     buttonStart.Enabled = True
                     buttonStop.Enabled = False
@@ -1067,6 +1068,7 @@ Partial Public Class TRaNGen2
                         Exit Sub
                     End If
                 Else
+                    aTimer.Stop()
                     MessageBox.Show("TRaNGen2 must be registered to use the this device", "Not Registered", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     buttonStart.Enabled = True
                     buttonStop.Enabled = False
