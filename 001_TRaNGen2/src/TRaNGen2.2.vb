@@ -162,13 +162,13 @@ Partial Public Class TRaNGen2
         ' list item.
         comboboxLowerRange.SelectedText = My.Settings.savedLowRange
         comboboxUpperRange.SelectedText = My.Settings.savedUpperRange
-        textboxNumOfNums.Text = My.Settings.savedNumOfNums
 
         ' combobox with number values 2-256
         comboboxCSVcolumns.SelectedIndex = My.Settings.savedCSVcols
 
         ' combobox with number values 1-999
         comboboxCSVrows.SelectedIndex = My.Settings.savedCSVrows
+        textboxNumOfNums.Text = My.Settings.savedNumOfNums
 
         ' Set the output directory text box
         textboxOutputDirectory.Text = My.Settings.savedOutputDirectory
