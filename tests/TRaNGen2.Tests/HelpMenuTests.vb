@@ -1,16 +1,5 @@
 Public Class HelpMenuTests
-    Inherits ProgramTest
-    Implements IDisposable
-
-    Private ReadOnly form As New Global.TRaNGen2.TRaNGen2()
-
-    Public Sub New()
-        form.Show()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        form.Dispose()
-    End Sub
+    Inherits MainWindowTest
 
     <Fact>
     Public Sub ViewHelpShowsTheHelpText()

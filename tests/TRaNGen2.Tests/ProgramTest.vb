@@ -23,10 +23,10 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>
-    ''' Runs action, which opens a modal window; a timer that the window's loop runs closes it with
-    ''' answer and hands it back.
+    ''' Runs action, which opens a modal window; a timer that the window's loop runs hands the window
+    ''' to choose, if given, closes it with answer and hands it back.
     ''' </summary>
-    Protected Shared Function WhileModal(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As Form
+    Protected Shared Function WhileModal(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal choose As Action(Of Form) = Nothing) As Form
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim shown As Form = Nothing
         Using timer As New Timer With {.Interval = 50}
@@ -36,6 +36,7 @@ Public MustInherit Class ProgramTest
                         If open.Modal AndAlso Not before.Contains(open) Then
                             timer.Stop()
                             shown = open
+                            If choose IsNot Nothing Then choose(open)
                             open.DialogResult = answer
                             Exit For
                         End If
@@ -53,5 +54,29 @@ Public MustInherit Class ProgramTest
         Dim box As Form = WhileModal(action, answer)
         Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
     End Function
+
+    ''' <summary>Types text into control as a user would: focus in, the text, focus out.</summary>
+    Protected Shared Sub Enter(ByVal control As Control, ByVal text As String)
+        control.Focus()
+        control.Text = text
+        control.Parent.SelectNextControl(control, True, True, True, True)
+    End Sub
+
+End Class
+
+''' <summary>Tests that work the main window, shown as at the start.</summary>
+Public MustInherit Class MainWindowTest
+    Inherits ProgramTest
+    Implements IDisposable
+
+    Protected ReadOnly form As New Global.TRaNGen2.TRaNGen2()
+
+    Protected Sub New()
+        form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+    End Sub
 
 End Class
