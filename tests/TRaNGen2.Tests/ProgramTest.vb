@@ -14,6 +14,7 @@ Public MustInherit Class ProgramTest
 
     Shared Sub New()
         Directory.CreateDirectory(RunFolder)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Directory.Delete(RunFolder, True)
         ' Mono keeps My.Settings under XDG_DATA_HOME and the registry under MONO_REGISTRY_PATH.
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(RunFolder, "settings"))
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(RunFolder, "registry"))
