@@ -44,13 +44,10 @@ namespace AleaLib {
         }
 
         private void Finalize() {
+            // Releases the connection point that Init found; no event sinks are ever advised.
             if (this.m_ConnectionPoint != null) {
-                foreach (_DAleaEvents_SinkHelper sink in this.m_aEventSinkHelpers) {
-                    this.m_ConnectionPoint.Unadvise(sink.m_dwCookie);
-                }
                 global::System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                 this.m_ConnectionPoint = null;
-                this.m_aEventSinkHelpers = null;
             }
         }
 
