@@ -445,7 +445,7 @@ Partial Public Class TRaNGen2
         textboxOutputFilename.Text = textboxBaseFileName.Text.Trim & stringOutputFileSequenceNum.PadLeft(4, "0"c) & stringSelectedFileType
     End Sub
 
-    Private Sub textboxFileSequenceNum_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub textboxFileSequenceNum_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles textboxFileSequenceNum.KeyUp
         stringOutputFileSequenceNum = textboxFileSequenceNum.Text
         If stringOutputFileSequenceNum.Length > 0 Then
             textboxOutputFilename.Text = textboxBaseFileName.Text.Trim & stringOutputFileSequenceNum.PadLeft(4, "0"c) & stringSelectedFileType
@@ -469,12 +469,12 @@ Partial Public Class TRaNGen2
         End If
     End Sub
 
-    Private Sub textboxFileSequenceNum_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub textboxFileSequenceNum_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles textboxFileSequenceNum.KeyPress
         Dim NumberTest As String = "0123456789" & vbBack
         If NumberTest.IndexOf(e.KeyChar) = -1 Then e.Handled = True
     End Sub
 
-    Private Sub textboxFileSequenceNum_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub textboxFileSequenceNum_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles textboxFileSequenceNum.TextChanged
         ' Empty text counts as sequence number 0.
         If textboxFileSequenceNum.Text.Length > 0 Then int32FileSequenceNum = textboxFileSequenceNum.Text Else int32FileSequenceNum = 0
     End Sub
