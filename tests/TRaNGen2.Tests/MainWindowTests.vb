@@ -67,6 +67,15 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub SequenceTakesDigitsOnlyAndEmptyBecomesZeros()
+        Assert.Equal("7"c, Press(form.textboxFileSequenceNum, "7"c))
+        Assert.Null(Press(form.textboxFileSequenceNum, "x"c))
+        form.textboxFileSequenceNum.Text = ""
+        GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form.textboxFileSequenceNum, {New KeyEventArgs(Keys.Back)})
+        Assert.Equal("0000", form.textboxFileSequenceNum.Text)
+    End Sub
+
+    <Fact>
     Public Sub CsvQuantityIsRowsTimesColumns()
         form.comboboxFileType.SelectedIndex = 2
         form.comboboxCSVcolumns.SelectedIndex = 8

@@ -56,6 +56,13 @@ Public MustInherit Class ProgramTest
         Return CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
     End Function
 
+    ''' <summary>Presses key in box; gives the character that the box takes, or Nothing.</summary>
+    Protected Shared Function Press(ByVal box As TextBox, ByVal key As Char) As Char?
+        Dim e As New KeyPressEventArgs(key)
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {e})
+        Return If(e.Handled, CType(Nothing, Char?), e.KeyChar)
+    End Function
+
     ''' <summary>Types text into control as a user would: focus in, the text, focus out.</summary>
     Protected Shared Sub Enter(ByVal control As Control, ByVal text As String)
         control.Focus()

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>File > Register and the registration that the start reads.</summary>
 Public Class RegisterTests
     Inherits ProgramTest
@@ -19,13 +17,6 @@ Public Class RegisterTests
         registration.Dispose()
         My.Computer.Registry.CurrentUser.DeleteSubKeyTree("Software\ALRORIO Software", False)
     End Sub
-
-    ''' <summary>Presses key in box; gives the character that the box takes, or Nothing.</summary>
-    Private Shared Function Press(ByVal box As TextBox, ByVal key As Char) As Char?
-        Dim e As New KeyPressEventArgs(key)
-        GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {e})
-        Return If(e.Handled, CType(Nothing, Char?), e.KeyChar)
-    End Function
 
     Private Sub TypeKey(ParamArray ByVal parts As String())
         registration.textboxRegKey1.Text = parts(0)
