@@ -76,8 +76,11 @@ Public Class GenerateTests
         form.comboboxCSVrows.SelectedIndex = 3
         Dim rows As String() = File.ReadAllLines(Start().Single())
         Assert.Equal(4, rows.Length)
-        Assert.All(rows, Sub(row) Assert.All(row.Split(","c), Sub(value) Assert.InRange(Integer.Parse(value), 0, 255)))
-        Assert.All(rows, Sub(row) Assert.Equal(3, row.Split(","c).Length))
+        For Each row As String In rows
+            Dim values As String() = row.Split(","c)
+            Assert.Equal(3, values.Length)
+            Assert.All(values, Sub(value) Assert.InRange(Integer.Parse(value), 0, 255))
+        Next
     End Sub
 
     <Fact>
