@@ -386,7 +386,7 @@ Partial Public Class TRaNGen2
                                                 ' The Integer from Next is stored in a Byte, so the
                                                 ' range fields must keep every result within 0 to
                                                 ' 255.
-                                                BinaryWrite0000(int32InnerLoop - 1) = int32MSRndNum.Next(int32LowerRangeMin, int64UpperRangeMax)
+                                                BinaryWrite0000(int32InnerLoop - 1) = int32MSRndNum.Next(int32LowerRangeMin, int64UpperRangeMax + 1)
                                             Next int32InnerLoop
                                             ' Only the filled front part of the buffer is written.
                                             ' The count is again int32InnerLoop - 1.
@@ -398,7 +398,7 @@ Partial Public Class TRaNGen2
                                             End If
                                         Else                                              'yes, write out just a portion file to hard drive
                                             For int32InnerLoop = 1 To int32NumsLooper
-                                                BinaryWrite0000(int32InnerLoop - 1) = int32MSRndNum.Next(int32LowerRangeMin, int64UpperRangeMax)
+                                                BinaryWrite0000(int32InnerLoop - 1) = int32MSRndNum.Next(int32LowerRangeMin, int64UpperRangeMax + 1)
                                             Next int32InnerLoop
                                             FileStream0000.Write(BinaryWrite0000, 0, int32InnerLoop - 1)           ' write to harddrive
                                             int32NumsLooper = int32NumsLooper - (int32InnerLoop - 1)
@@ -448,8 +448,8 @@ Partial Public Class TRaNGen2
                                             ' Unlike the TXT branches, the CSV integer branches
                                             ' use int32LowerRange and int32UpperRange as they
                                             ' stand and do not re-read the combo boxes.
-                                            ' Random.Next excludes the upper bound.
-                                            int32LoopRndNum = int32MSRndNum.Next(int32LowerRange, int32UpperRange)
+                                            ' Random.Next excludes its upper bound, so one is added.
+                                            int32LoopRndNum = int32MSRndNum.Next(int32LowerRange, int32UpperRange + 1)
                                             StreamWrite0000.Write(int32LoopRndNum)
                                             If int32InnerLoop < int32CSVcolumns - 1 Then
                                                 StreamWrite0000.Write(",")
@@ -512,7 +512,7 @@ Partial Public Class TRaNGen2
                                     StreamWrite0000 = New StreamWriter(stringOutputFileName)
                                     For int32OuterLoop = 0 To int32CSVrows - 1
                                         For int32InnerLoop = 0 To int32CSVcolumns - 1
-                                            int32LoopRndNum = int32MSRndNum.Next(int32LowerRange, int32UpperRange)
+                                            int32LoopRndNum = int32MSRndNum.Next(int32LowerRange - 1, int32UpperRange) + 1
                                             StreamWrite0000.Write(int32LoopRndNum)
                                             If int32InnerLoop < int32CSVcolumns - 1 Then
                                                 StreamWrite0000.Write(",")

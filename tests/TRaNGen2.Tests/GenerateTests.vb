@@ -62,25 +62,40 @@ Public Class GenerateTests
     End Sub
 
     <Fact>
-    Public Sub BinaryWritesTheQuantityInBytes()
-        Choose(1, 0, "1000")
+    Public Sub BinaryWritesTheQuantityInBytesFromZeroTo255()
+        Choose(1, 0, "5000")
         Dim name As String = Start().Single()
         Assert.Equal("RAND0001.BIN", Path.GetFileName(name))
-        Assert.Equal(1000, New FileInfo(name).Length)
+        Dim bytes As Byte() = File.ReadAllBytes(name)
+        Assert.Equal(5000, bytes.Length)
+        Assert.Contains(CByte(0), bytes)
+        Assert.Contains(CByte(255), bytes)
     End Sub
 
+    ''' <summary>Clicks Start and gives the numbers of the newest file's rows.</summary>
+    Private Function CsvRows() As Long()()
+        Return File.ReadAllLines(Start().Last()).Select(Function(row) row.Split(","c).Select(Function(value) Long.Parse(value)).ToArray()).ToArray()
+    End Function
+
     <Fact>
-    Public Sub CsvWritesRowsOfColumns()
+    Public Sub CsvWritesRowsOfColumnsUpToTheInclusiveUpperValue()
         form.comboboxFileType.SelectedIndex = 2
-        form.comboboxCSVcolumns.SelectedIndex = 1
-        form.comboboxCSVrows.SelectedIndex = 3
-        Dim rows As String() = File.ReadAllLines(Start().Single())
-        Assert.Equal(4, rows.Length)
-        For Each row As String In rows
-            Dim values As String() = row.Split(","c)
-            Assert.Equal(3, values.Length)
-            Assert.All(values, Sub(value) Assert.InRange(Integer.Parse(value), 0, 255))
-        Next
+        form.comboboxCSVcolumns.SelectedIndex = 98
+        form.comboboxCSVrows.SelectedIndex = 49
+        Dim rows As Long()() = CsvRows()
+        Assert.Equal(50, rows.Length)
+        Assert.All(rows, Sub(row) Assert.Equal(100, row.Length))
+        Dim bytes As Long() = rows.SelectMany(Function(row) row).ToArray()
+        Assert.All(bytes, Sub(value) Assert.InRange(value, 0, 255))
+        Assert.Contains(255L, bytes)
+        form.comboboxCSVcolumns.SelectedIndex = 8
+        form.comboboxCSVrows.SelectedIndex = 8
+        form.comboboxNumType.SelectedIndex = 1
+        Enter(form.comboboxLowerRange, "-1")
+        Enter(form.comboboxUpperRange, "1")
+        Assert.Equal({-1L, 0L, 1L}, CsvRows().SelectMany(Function(row) row).Distinct().OrderBy(Function(n) n))
+        Enter(form.comboboxUpperRange, Integer.MaxValue.ToString)
+        Assert.All(CsvRows().SelectMany(Function(row) row), Sub(value) Assert.InRange(value, -1, Integer.MaxValue))
     End Sub
 
     <Fact>
