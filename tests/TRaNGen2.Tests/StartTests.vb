@@ -1,5 +1,14 @@
+Imports System.IO
+Imports System.Reflection
+
 Public Class StartTests
     Inherits ProgramTest
+
+    <Fact>
+    Public Sub ResolverAnswersNoLookupButProgressBars()
+        ' Mono asks for UIAutomationWinforms at every start of a Windows Forms program.
+        Assert.Throws(Of FileNotFoundException)(Function() Assembly.Load("UIAutomationWinforms"))
+    End Sub
 
     <Fact>
     Public Sub SplashShowsVersionAndCompanyAndFillsItsBar()

@@ -42,7 +42,7 @@ Namespace My
 
         Shared Sub New()
             ' The shared constructor registers the resolver before any instance exists. Every
-            ' failed assembly lookup reaches it, and args is not read.
+            ' failed assembly lookup reaches it; it answers only the one for ProgressBars.
             AddHandler AppDomain.CurrentDomain.AssemblyResolve, AddressOf Resolver
         End Sub
 
@@ -50,6 +50,7 @@ Namespace My
             '*
             '*  Statically load library from resource
             '*
+            If New AssemblyName(args.Name).Name <> "ProgressBars" Then Return Nothing
             Dim a2 As Assembly
             Dim resource As String = "TRaNGen2.ProgressBars.dll"
             Dim thisExe As Assembly = System.Reflection.Assembly.GetExecutingAssembly()
@@ -59,6 +60,7 @@ Namespace My
             ' array exactly the stream's length.
             ReDim bytes(CInt(file.Length - 1))
             file.Read(bytes, 0, bytes.Length)
+            file.Close()
             a2 = System.Reflection.Assembly.Load(bytes)
 
             Return a2
