@@ -26,7 +26,8 @@ Partial Public Class TRaNGen2
             .RootFolder = Environment.SpecialFolder.Desktop
             .SelectedPath = "c:\"
             .Description = "Select the output directory"
-            If .ShowDialog = Windows.Forms.DialogResult.OK Then
+            If .ShowDialog <> Windows.Forms.DialogResult.OK Then
+                Exit Sub
             End If
         End With
         'Below is kludge, hmmm....

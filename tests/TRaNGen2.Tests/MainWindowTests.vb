@@ -92,6 +92,8 @@ Public Class MainWindowTests
                        browser.SelectedPath = RunFolder
                    End Sub)
         Assert.Equal(RunFolder & "\", form.textboxOutputDirectory.Text)
+        WhileModal(Sub() form.buttonBrowseDirectories.PerformClick(), DialogResult.Cancel)
+        Assert.Equal(RunFolder & "\", form.textboxOutputDirectory.Text)
     End Sub
 
 End Class
