@@ -329,12 +329,11 @@ Partial Public Class TRaNGen2
     End Sub
 
     Private Sub comboboxLowerRange_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboboxLowerRange.LostFocus
-        ' CLng raises InvalidCastException on text that is not a number, such as a lone "-". The
-        ' KeyPress filter only blocks typed characters, not pasted text.
-        int64LowerRange = CLng(comboboxLowerRange.Text)
+        ' The KeyPress filter only blocks typed characters, not pasted text.
         ' The accepted lower range is -2147483647 to 2147483646. Anything outside it, for example
-        ' 3000000000, resets both the field and int32LowerRange to -2147483647.
-        If (int64LowerRange >= -2147483647L And int64LowerRange <= 2147483646L) Then
+        ' 3000000000, and text that is not a number, such as a lone "-", reset both the field and
+        ' int32LowerRange to -2147483647.
+        If Long.TryParse(comboboxLowerRange.Text, int64LowerRange) AndAlso (int64LowerRange >= -2147483647L And int64LowerRange <= 2147483646L) Then
             int32LowerRange = CInt(comboboxLowerRange.Text)
         Else
             int32LowerRange = -2147483647
@@ -347,10 +346,9 @@ Partial Public Class TRaNGen2
 
     'UPPER RANGE (INCLUSIVE)
     Private Sub comboboxUpperRange_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboboxUpperRange.LostFocus
-        int64UpperRange = CLng(comboboxUpperRange.Text)
         ' Upper values from -2147483646 to 2147483647 are kept. Anything else, for example
-        ' 5000000000, is replaced by Integer.MaxValue.
-        If (int64UpperRange <= 2147483647L And int64UpperRange > -2147483647L) Then
+        ' 5000000000 or text that is not a number, is replaced by Integer.MaxValue.
+        If Long.TryParse(comboboxUpperRange.Text, int64UpperRange) AndAlso (int64UpperRange <= 2147483647L And int64UpperRange > -2147483647L) Then
             int32UpperRange = CInt(comboboxUpperRange.Text)
         Else
             int32UpperRange = Integer.MaxValue
@@ -459,11 +457,11 @@ Partial Public Class TRaNGen2
 
     Private Sub textboxFileSequenceNum_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles textboxFileSequenceNum.LostFocus
         stringOutputFileSequenceNum = textboxFileSequenceNum.Text.Trim
-        ' CInt drops leading zeros and spaces, then PadLeft restores four digits: " 0042 " becomes
-        ' "42", then "0042". Longer numbers are not cut: "12345" stays "12345". Text that is not a
-        ' number, including empty text, makes CInt raise InvalidCastException. The file-type
-        ' handler calls this directly, so this rule also applies when the file type changes.
-        stringOutputFileSequenceNum = CStr(CInt(stringOutputFileSequenceNum)).PadLeft(4, "0"c)
+        ' Val drops leading zeros and spaces, then PadLeft restores four digits: " 0042 " becomes
+        ' "42", then "0042". Longer numbers are not cut: "12345" stays "12345". Val reads only the
+        ' leading digits, and empty text counts as 0, so it becomes "0000". The file-type handler
+        ' calls this directly, so this rule also applies when the file type changes.
+        stringOutputFileSequenceNum = CStr(CInt(Val(stringOutputFileSequenceNum))).PadLeft(4, "0"c)
         textboxFileSequenceNum.Text = stringOutputFileSequenceNum
         If textboxFileSequenceNum.TextLength > 0 Then
             textboxOutputFilename.Text = textboxBaseFileName.Text.Trim & stringOutputFileSequenceNum & stringSelectedFileType

@@ -42,6 +42,16 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub RangesResetTextThatIsNotANumber()
+        form.comboboxFileType.SelectedIndex = 0
+        form.comboboxNumType.SelectedIndex = 1
+        Enter(form.comboboxLowerRange, "-")
+        Assert.Equal("-2147483647", form.comboboxLowerRange.Text)
+        Enter(form.comboboxUpperRange, "-")
+        Assert.Equal("2147483647", form.comboboxUpperRange.Text)
+    End Sub
+
+    <Fact>
     Public Sub QuantityIsCappedAtTwoBillion()
         Assert.StartsWith("Number quantity exceeded maximum of ", MessageOf(Sub() form.textboxNumOfNums.Text = "3000000000"))
         Assert.Equal("2000000000", form.textboxNumOfNums.Text)
@@ -72,6 +82,8 @@ Public Class MainWindowTests
         Assert.Null(Press(form.textboxFileSequenceNum, "x"c))
         form.textboxFileSequenceNum.Text = ""
         GetType(Control).GetMethod("OnKeyUp", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form.textboxFileSequenceNum, {New KeyEventArgs(Keys.Back)})
+        Assert.Equal("0000", form.textboxFileSequenceNum.Text)
+        Enter(form.textboxFileSequenceNum, "")
         Assert.Equal("0000", form.textboxFileSequenceNum.Text)
     End Sub
 
