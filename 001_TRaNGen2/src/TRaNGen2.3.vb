@@ -564,9 +564,10 @@ Partial Public Class TRaNGen2
                                         For int32OuterLoop = 0 To int32CSVrows - 1
                                             For int32InnerLoop = 0 To int32CSVcolumns - 1
                                                 doubleMSRndNum = msRNG.NextDouble()
-                                                ' Formatted with the current culture, the same as
-                                                ' the TXT real-number branch.
-                                                StreamWrite0000.Write(doubleMSRndNum.ToString)
+                                                ' Formatted with the invariant culture, so the
+                                                ' decimal point can't be taken for the comma that
+                                                ' separates the columns.
+                                                StreamWrite0000.Write(doubleMSRndNum.ToString(Globalization.CultureInfo.InvariantCulture))
                                                 If int32InnerLoop < int32CSVcolumns - 1 Then
                                                     StreamWrite0000.Write(",")
                                                 End If      ' write the coma if not the last entry in the CSV file
@@ -1009,9 +1010,9 @@ Partial Public Class TRaNGen2
                                     For int32OuterLoop = 0 To int32CSVrows - 1
                                         For int32InnerLoop = 0 To int32CSVcolumns - 1
                                             AleaDoubleRandomNum = Alea1.GetRandomDouble()
-                                            ' Formatted with the current culture, the same as the
-                                            ' other real-number branches.
-                                            StreamWrite0200.Write(AleaDoubleRandomNum.ToString)           ' write to harddrive
+                                            ' Formatted with the invariant culture, as in the
+                                            ' other CSV real-number branch.
+                                            StreamWrite0200.Write(AleaDoubleRandomNum.ToString(Globalization.CultureInfo.InvariantCulture))           ' write to harddrive
                                             If int32InnerLoop < int32CSVcolumns - 1 Then
                                                 StreamWrite0200.Write(",")
                                             End If      ' write the coma if not the last entry in the CSV file

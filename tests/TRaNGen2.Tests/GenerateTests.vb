@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports System.IO
 
 ''' <summary>Start and Stop with each generator, writing to a folder of the test's own.</summary>
@@ -96,6 +97,24 @@ Public Class GenerateTests
         Assert.Equal({-1L, 0L, 1L}, CsvRows().SelectMany(Function(row) row).Distinct().OrderBy(Function(n) n))
         Enter(form.comboboxUpperRange, Integer.MaxValue.ToString)
         Assert.All(CsvRows().SelectMany(Function(row) row), Sub(value) Assert.InRange(value, -1, Integer.MaxValue))
+    End Sub
+
+    <Fact>
+    Public Sub CsvDoublesKeepTheirColumnsWhereTheDecimalSeparatorIsAComma()
+        form.comboboxFileType.SelectedIndex = 2
+        form.comboboxNumType.SelectedIndex = 2
+        form.comboboxCSVcolumns.SelectedIndex = 8
+        Dim culture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
+        Dim rows As String()
+        Try
+            rows = File.ReadAllLines(Start().Single())
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Dim values As String()() = rows.Select(Function(row) row.Split(","c)).ToArray()
+        Assert.All(values, Sub(row) Assert.Equal(10, row.Length))
+        Assert.All(values.SelectMany(Function(row) row), Sub(value) Assert.InRange(Double.Parse(value, CultureInfo.InvariantCulture), 0.0, 1.0))
     End Sub
 
     <Fact>
