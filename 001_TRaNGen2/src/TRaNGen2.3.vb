@@ -728,7 +728,7 @@ Partial Public Class TRaNGen2
                                             ' Only the final partial batch is guarded. If a read
                                             ' fails on iteration k, then k - 1 numbers were
                                             ' written. The counter drops and the bars rise by that
-                                            ' many, and the While loop tries again for the rest.
+                                            ' many, and the run then ends as Stop ends it.
                                             Try
                                                 For int32InnerLoop0000 = 1 To int32NumsLooper
                                                     int32LoopRndNum0000 = Alea1.GetRandomByte()
@@ -736,6 +736,7 @@ Partial Public Class TRaNGen2
                                                 Next int32InnerLoop0000
                                             Catch StreamWrite0000Cxp As System.Exception
                                                 MessageBox.Show("Could not read from the Alea device" & Environment.NewLine & StreamWrite0000Cxp.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                                buttonStop_Click(sender, e)
                                                 Exit Try
                                             End Try
 
