@@ -252,10 +252,10 @@ Partial Public Class TRaNGen2
         End Try
 
         Try
-            Dim searchComPortsPresent As New ManagementObjectSearcher("\root\CIMV2", "Select DeviceID?, Name, ProviderType? from win32_SerialPort")
+            Dim searchComPortsPresent As New ManagementObjectSearcher("\root\CIMV2", "Select DeviceID, Name, ProviderType from win32_SerialPort")
             For Each queryObjectFORcomPortsPresent As ManagementObject In searchComPortsPresent.Get()
-                deviceName = queryObjectFORcomPortsPresent("ProviderType?").ToString & " - " & queryObjectFORcomPortsPresent("Name").ToString
-                comPort = queryObjectFORcomPortsPresent("DeviceID?").ToString.Substring(3)
+                deviceName = queryObjectFORcomPortsPresent("ProviderType").ToString & " - " & queryObjectFORcomPortsPresent("Name").ToString
+                comPort = queryObjectFORcomPortsPresent("DeviceID").ToString.Substring(3)
                 comPortsPresent.Add(comPort, deviceName)
             Next
         Catch ex As Exception

@@ -287,6 +287,8 @@ Module TRaNGen2Module
         ' ShowDialog blocks until the splash closes, so the timer has to be started before this
         ' call; its Tick is then handled inside the dialog's message loop.
         frmSplash.ShowDialog()
+        ' A form closed after ShowDialog is only hidden, so the splash is released here.
+        frmSplash.Dispose()
 
     End Sub
 
