@@ -3,7 +3,6 @@ Imports System.IO
 Imports System.IO.Ports
 Imports System.Security.Permissions
 Imports AleaLib
-Imports TRaNGen2.ProgressBars
 Imports System.Timers
 
 

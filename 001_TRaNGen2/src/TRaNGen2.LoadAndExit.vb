@@ -5,7 +5,6 @@ Imports System.Management
 Imports System.IO.Ports
 Imports TRaNGen2.TRaNGen2Module
 Imports System.Net.Sockets
-Imports TRaNGen2.usbtmcDeviceClass
 Imports System.Runtime.InteropServices
 
 Partial Public Class TRaNGen2
