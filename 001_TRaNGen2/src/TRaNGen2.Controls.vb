@@ -50,7 +50,7 @@ Partial Class TRaNGen2
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents UpdatesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ElmeniaOTPFileSetupToolStripMenuItemAlea As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CryptraOTPFileSetupToolStripMenuItemAlea As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents progressbarFile As System.Windows.Forms.ProgressBar
     Friend WithEvents progressbarJob As System.Windows.Forms.ProgressBar
     Friend WithEvents AxAlea1 As AleaLib.Alea
@@ -65,5 +65,5 @@ Partial Class TRaNGen2
     Friend WithEvents statuslabelET As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents buttonFindPorts As System.Windows.Forms.Button
     Friend WithEvents TrueRNGport As System.IO.Ports.SerialPort
-    Friend WithEvents ElmeniaOTPFileSetupToolStripMenuItemTrueRNG As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CryptraOTPFileSetupToolStripMenuItemTrueRNG As System.Windows.Forms.ToolStripMenuItem
 End Class

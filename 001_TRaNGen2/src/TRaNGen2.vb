@@ -22,7 +22,4 @@ Partial Public Class TRaNGen2
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents CryptraOTPFileSetupToolStripMenuItemAlea As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CryptraOTPFileSetupToolStripMenuItemTrueRNG As System.Windows.Forms.ToolStripMenuItem
-
 End Class
