@@ -35,21 +35,18 @@ Module TRaNGen2Module
     Public Const int64_500MillionBytes As Long = 500000000
     Public Const int64_1BillionBytes As Long = 1000000000
     Public Const int64_2BillionBytes As Long = 2000000000
-    Public Const int32_2BillionBytes As Long = 2000000000
+    Public Const int32_2BillionBytes As Integer = 2000000000
     Public Const int64_1Gigabytes As Long = 1073741824
     ''' <summary>
     ''' One above Integer.MinValue (-2147483648), which is never used as a lower bound.
     ''' </summary>
     Public Const int32_LowerRangeSmallest As Integer = -2147483647
-    ''' <summary>
-    ''' Declared Integer, so this limit stays within 32-bit range despite the int64 name.
-    ''' </summary>
-    Public Const int64_LowerRangeSmallest As Integer = int32_LowerRangeSmallest
+    Public Const int64_LowerRangeSmallest As Long = int32_LowerRangeSmallest
     ''' <summary>
     ''' One above the smallest lower bound, so an upper bound always leaves room for a lower bound
     ''' below it.
     ''' </summary>
-    Public Const int32_UpperRangeSmallest As Long = -2147483646
+    Public Const int32_UpperRangeSmallest As Integer = -2147483646
 
     Public Const int64_UpperRangeSmallest As Long = int32_UpperRangeSmallest
     Public Const int32_UpperRangeBiggest As Integer = 2147483647
@@ -58,7 +55,7 @@ Module TRaNGen2Module
     ''' One below the biggest upper bound (2147483646), so the lower bound always stays under the
     ''' upper bound.
     ''' </summary>
-    Public Const int32_LowerRangeBiggest As Long = int32_UpperRangeBiggest - 1
+    Public Const int32_LowerRangeBiggest As Integer = int32_UpperRangeBiggest - 1
     Public Const int64_LowerRangeBiggest As Long = int32_LowerRangeBiggest
     ''' <summary>
     ''' 3 * 1073741824 bytes.
