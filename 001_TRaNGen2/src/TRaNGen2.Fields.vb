@@ -50,14 +50,14 @@ Partial Public Class TRaNGen2
             ' This handler also needs a selected item. The generator codes 0, 1 and 2 set here are
             ' what the file-type and number-type handlers branch on.
             Select Case .SelectedItem.ToString
-                Case "PRNG Microsoft"
-                    int32SelectedGenerator = 0 'Math.Random.Next()
+                Case stringconstGeneratorPRNGMS
+                    int32SelectedGenerator = int32constGeneratorPRNGMS
                     statuslabelComPort.Text = ""
-                Case "TRNG Alea I (Araneus)"
-                    int32SelectedGenerator = 1 'Alea I
+                Case stringconstGeneratorTRNGAlea1
+                    int32SelectedGenerator = int32constGeneratorTRNGAlea1
                     statuslabelComPort.Text = ""
-                Case "TRNG TrueRNG (ubld.it)"
-                    int32SelectedGenerator = 2 'Ubld.It TrueRNG
+                Case stringconstGeneratorTrueRNG
+                    int32SelectedGenerator = int32constGeneratorTrueRNG
                     ' Only the TrueRNG choice shows a COM port label. The other generators clear
                     ' it.
                     statuslabelComPort.Text = "COMPORT: "
@@ -68,8 +68,8 @@ Partial Public Class TRaNGen2
         ' changes. The file-type handler is therefore called directly below, so the lists are
         ' rebuilt for the new generator even when both combos were already at index 0.
         Application.DoEvents()
-        comboboxFileType.SelectedIndex = 0
-        comboboxNumType.SelectedIndex = 0
+        comboboxFileType.SelectedIndex = int32constFileTypeASCII
+        comboboxNumType.SelectedIndex = int32constNumTypeByte
         ' The file-type handler branches on int32SelectedGenerator, so the generator code must be
         ' set above before this call.
         comboboxFileType_SelectedIndexChanged(sender, e)
@@ -78,23 +78,22 @@ Partial Public Class TRaNGen2
     '(2)COMBOBOX: SELECT OUTPUT FILETYPE
     Private Sub comboboxFileType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxFileType.SelectedIndexChanged
         With comboboxFileType
-            ' The Case strings must match the item texts exactly, including the double spaces.
             ' SelectedItem is Nothing when no item is selected, so an item must be selected before
             ' this runs.
             Select Case .SelectedItem.ToString
-                Case "ASCII  [.ASC]"
-                    int32SelectedFileType = 0
-                    stringSelectedFileType = ".ASC"
+                Case stringconstFileTypeASCII
+                    int32SelectedFileType = int32constFileTypeASCII
+                    stringSelectedFileType = stringconstFileTypeASCIIext
                     textboxOutputFilename.Text = stringOutputBaseFilename & stringSequenceNum & stringSequenceNum
                     textboxNumOfNums.ReadOnly = False
                     textboxNumOfNums.BackColor = Color.White
                     Select Case int32SelectedGenerator
-                        Case 0 ' Math.Random.Next()
+                        Case int32constGeneratorPRNGMS
                             comboboxNumType.Items.Clear()
-                            comboboxNumType.Items.Add("Byte")
-                            comboboxNumType.Items.Add("32-bit Integer")
-                            comboboxNumType.Items.Add("Float Double")
-                            comboboxNumType.SelectedIndex = 0
+                            comboboxNumType.Items.Add(stringconstNumTypeByte)
+                            comboboxNumType.Items.Add(stringconstNumType32bitInt)
+                            comboboxNumType.Items.Add(stringconstNumTypeFloatDouble)
+                            comboboxNumType.SelectedIndex = int32constNumTypeByte
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDown
                             comboboxLowerRange.Items.Clear()
                             comboboxLowerRange.BackColor = Color.White
@@ -102,12 +101,12 @@ Partial Public Class TRaNGen2
                             comboboxUpperRange.DropDownStyle = ComboBoxStyle.DropDown
                             comboboxUpperRange.Items.Clear()
                             comboboxUpperRange.BackColor = Color.White
-                        Case 1 'Alea I
+                        Case int32constGeneratorTRNGAlea1
                             comboboxNumType.Items.Clear()
-                            comboboxNumType.Items.Add("Byte")
-                            comboboxNumType.Items.Add("32-bit Integer")
-                            comboboxNumType.Items.Add("Float Double")
-                            comboboxNumType.SelectedIndex = 0
+                            comboboxNumType.Items.Add(stringconstNumTypeByte)
+                            comboboxNumType.Items.Add(stringconstNumType32bitInt)
+                            comboboxNumType.Items.Add(stringconstNumTypeFloatDouble)
+                            comboboxNumType.SelectedIndex = int32constNumTypeByte
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDown
                             comboboxLowerRange.Items.Clear()
                             comboboxLowerRange.BackColor = Color.White
@@ -115,10 +114,10 @@ Partial Public Class TRaNGen2
                             comboboxUpperRange.DropDownStyle = ComboBoxStyle.DropDown
                             comboboxUpperRange.Items.Clear()
                             comboboxUpperRange.BackColor = Color.White
-                        Case 2 'TrueRNG
+                        Case int32constGeneratorTrueRNG
                             comboboxNumType.Items.Clear()
-                            comboboxNumType.Items.Add("Byte")
-                            comboboxNumType.SelectedIndex = 0
+                            comboboxNumType.Items.Add(stringconstNumTypeByte)
+                            comboboxNumType.SelectedIndex = int32constNumTypeByte
                             int32LowerRangeMin = 0   'set minimum lower quantity to 0
                             ' DropDownList stops free typing, so only the single listed value can
                             ' be chosen.
@@ -149,12 +148,12 @@ Partial Public Class TRaNGen2
                     ' This rebuilds the output file name so it carries the extension just
                     ' selected.
                     textboxFileSequenceNum_LostFocus(sender, e)
-                Case "Binary  [.BIN]"
-                    int32SelectedFileType = 1
-                    stringSelectedFileType = ".BIN"
+                Case stringconstFileTypeBinary
+                    int32SelectedFileType = int32constFileTypeBinary
+                    stringSelectedFileType = stringconstFileTypeBinaryExt
                     comboboxNumType.Items.Clear()
-                    comboboxNumType.Items.Add("Byte")
-                    comboboxNumType.SelectedIndex = 0
+                    comboboxNumType.Items.Add(stringconstNumTypeByte)
+                    comboboxNumType.SelectedIndex = int32constNumTypeByte
                     int32LowerRangeMin = 0                  'set minimum lower quantity to 0
                     comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                     comboboxLowerRange.Items.Clear()
@@ -181,20 +180,20 @@ Partial Public Class TRaNGen2
                         int32NumOfNums = 2000000000
                     End If
                     textboxFileSequenceNum_LostFocus(sender, e)
-                Case "CSV  [.CSV]"
-                    int32SelectedFileType = 2
-                    stringSelectedFileType = ".CSV"
+                Case stringconstFileTypeCSV
+                    int32SelectedFileType = int32constFileTypeCSV
+                    stringSelectedFileType = stringconstFileTypeCSVext
                     Select Case int32SelectedGenerator
-                        Case 0, 1
+                        Case int32constGeneratorPRNGMS, int32constGeneratorTRNGAlea1
                             comboboxNumType.Items.Clear()
-                            comboboxNumType.Items.Add("Byte")
-                            comboboxNumType.Items.Add("32-bit Integer")
-                            comboboxNumType.Items.Add("Float Double")
-                            comboboxNumType.SelectedIndex = 0
-                        Case 2
+                            comboboxNumType.Items.Add(stringconstNumTypeByte)
+                            comboboxNumType.Items.Add(stringconstNumType32bitInt)
+                            comboboxNumType.Items.Add(stringconstNumTypeFloatDouble)
+                            comboboxNumType.SelectedIndex = int32constNumTypeByte
+                        Case int32constGeneratorTrueRNG
                             comboboxNumType.Items.Clear()
-                            comboboxNumType.Items.Add("Byte")
-                            comboboxNumType.SelectedIndex = 0
+                            comboboxNumType.Items.Add(stringconstNumTypeByte)
+                            comboboxNumType.SelectedIndex = int32constNumTypeByte
                     End Select
                     labelColumns.Enabled = True
                     comboboxCSVcolumns.Enabled = True
@@ -220,8 +219,8 @@ Partial Public Class TRaNGen2
     Private Sub comboboxNumType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxNumType.SelectedIndexChanged
         With comboboxNumType
             Select Case .SelectedItem.ToString
-                Case "Byte"
-                    int32NumType = 0
+                Case stringconstNumTypeByte
+                    int32NumType = int32constNumTypeByte
                     comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                     comboboxLowerRange.Items.Clear()
                     comboboxLowerRange.BackColor = Color.Yellow
@@ -239,10 +238,10 @@ Partial Public Class TRaNGen2
                     int64UpperRangeMax = 255
                     int32QuantityMax = 2000000000
 
-                Case "32-bit Integer"
-                    int32NumType = 1
+                Case stringconstNumType32bitInt
+                    int32NumType = int32constNumType32bitInt
                     Select Case int32SelectedGenerator
-                        Case 0 'Math.Random.Next()
+                        Case int32constGeneratorPRNGMS
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDown
                             comboboxLowerRange.Items.Clear()
                             comboboxLowerRange.BackColor = Color.White
@@ -260,7 +259,7 @@ Partial Public Class TRaNGen2
                             int32LowerRange = -2147483647
                             int32UpperRange = Integer.MaxValue
                             int32QuantityMax = 2000000000
-                        Case 1 'Alea I
+                        Case int32constGeneratorTRNGAlea1
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                             comboboxLowerRange.Items.Clear()
                             comboboxLowerRange.BackColor = Color.Yellow
@@ -277,7 +276,7 @@ Partial Public Class TRaNGen2
                             ' 4294967295 is 2^32 - 1, the largest unsigned 32-bit value. It is
                             ' held in a Long because it does not fit in Int32.
                             int64QuantityMax = 4294967295 'largest 32-bit unsigned integer
-                        Case 2 'TrueRNG
+                        Case int32constGeneratorTrueRNG
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                             comboboxLowerRange.Items.Clear()
                             comboboxLowerRange.BackColor = Color.Yellow
@@ -294,13 +293,13 @@ Partial Public Class TRaNGen2
                             int64QuantityMax = 4294967295 'larget 32-bit unsigned integer
                     End Select
 
-                Case "Float Double"
-                    int32NumType = 2
+                Case stringconstNumTypeFloatDouble
+                    int32NumType = int32constNumTypeFloatDouble
                     doubleLowerRangeMin = 0.0
                     comboboxLowerRange.Text = "0.0"
                     doubleUpperRangeMax = 1.0
                     comboboxUpperRange.Text = "1.0"
-                    If "Float Double" = comboboxNumType.Text Then
+                    If stringconstNumTypeFloatDouble = comboboxNumType.Text Then
                         comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                         comboboxLowerRange.Items.Clear()
                         comboboxLowerRange.BackColor = Color.Yellow

@@ -46,7 +46,7 @@ Partial Public Class TRaNGen2
         ' Only for CSV output does the count of numbers come from the table size. Example: 10
         ' columns by 100 rows give 1000 numbers. TryParse leaves 0 when the text is not a number,
         ' so a bad entry produces files with no numbers.
-        If int32SelectedFileType = 2 Then
+        If int32SelectedFileType = int32constFileTypeCSV Then
             Int32.TryParse(comboboxCSVcolumns.Text, int32CSVcolumns)
             Int32.TryParse(comboboxCSVrows.Text, int32CSVrows)
             int32NumOfNums = int32CSVcolumns * int32CSVrows
@@ -85,9 +85,9 @@ Partial Public Class TRaNGen2
         ' 100001, the size of the byte buffers in the BIN branches.
         Dim speedfactor As Integer
         Select Case int32SelectedGenerator
-            Case 0          ' MS Random class
+            Case int32constGeneratorPRNGMS
                 speedfactor = 100000
-            Case 1          ' Alea
+            Case int32constGeneratorTRNGAlea1
                 speedfactor = 10000
             Case Else
                 speedfactor = 1
@@ -118,11 +118,11 @@ Partial Public Class TRaNGen2
         ''
         ''
         Select Case int32SelectedGenerator
-            Case 0          ' MS Random class
+            Case int32constGeneratorPRNGMS
                 Select Case int32SelectedFileType
-                    Case 0          ' TXT file
+                    Case int32constFileTypeASCII
                         Select Case int32SelectedNumType
-                            Case 0          ' 1 to 999
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
                                 Dim int32LoopRndNum As Integer
@@ -226,7 +226,7 @@ Partial Public Class TRaNGen2
                                     End If
                                     StreamWrite0000.Close()
                                 Next int32LoopFile
-                            Case 1          ' 0 to 999
+                            Case int32constNumType32bitInt
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
                                 Dim int32LoopRndNum As Integer
@@ -295,7 +295,7 @@ Partial Public Class TRaNGen2
                                     End If
                                     StreamWrite0100.Close()
                                 Next int32LoopFile
-                            Case 2          ' random real number
+                            Case int32constNumTypeFloatDouble
                                 ' Seeded from TickCount, so two instances created in the same tick
                                 ' produce the same sequence. NextDouble returns values from 0.0 up
                                 ' to but not including 1.0.
@@ -359,9 +359,9 @@ Partial Public Class TRaNGen2
                                     StreamWrite0200.Close()
                                 Next int32LoopFile
                         End Select
-                    Case 1          ' BIN file
+                    Case int32constFileTypeBinary
                         Select Case int32SelectedNumType
-                            Case 0          ' 1 to 255
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
                                 Dim FileStream0000 As FileStream
@@ -426,9 +426,9 @@ Partial Public Class TRaNGen2
                                     FileStream0000.Close()
                                 Next int32LoopFile
                         End Select
-                    Case 2          ' CSV file
+                    Case int32constFileTypeCSV
                         Select Case int32SelectedNumType
-                            Case 0     ' 1 to 999
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim int32OuterLoop As Integer
                                 Dim int32InnerLoop As Integer
@@ -495,7 +495,7 @@ Partial Public Class TRaNGen2
                                     ' which equals the job maximum, so both bars end full.
                                     progressbarJob.Value = progressbarFile.Value
                                 End If
-                            Case 1    ' 0 to 999
+                            Case int32constNumType32bitInt
                                 Dim int32LoopFile As Integer
                                 Dim int32OuterLoop As Integer
                                 Dim int32InnerLoop As Integer
@@ -544,7 +544,7 @@ Partial Public Class TRaNGen2
                                 Else
                                     progressbarJob.Value = progressbarFile.Value
                                 End If
-                            Case 2          ' real numbers
+                            Case int32constNumTypeFloatDouble
                                 Dim int32LoopFile As Integer
                                 Dim int32OuterLoop As Integer
                                 Dim int32InnerLoop As Integer
@@ -552,7 +552,7 @@ Partial Public Class TRaNGen2
                                 Dim msRNG As New System.Random(System.Environment.TickCount())
                                 Dim StreamWrite0000 As StreamWriter
                                 Dim int32ColumnRows As Integer
-                                If int32SelectedNumType = 2 Then  ' real numbers 0.0 to 1.0
+                                If int32SelectedNumType = int32constNumTypeFloatDouble Then  ' real numbers 0.0 to 1.0
                                     For int32LoopFile = 1 To int32NumOfFiles
                                         int32FileSequenceNum = CInt(stringFileSequenceNumStart) + int32LoopFile - 1
                                         stringFileSequenceNum = CStr(int32FileSequenceNum).PadLeft(4, "0")
@@ -603,7 +603,7 @@ Partial Public Class TRaNGen2
 
                         End Select
                 End Select
-            Case 1          ' Alea random hardware devices
+            Case int32constGeneratorTRNGAlea1
                 ' The device is opened and closed once as a probe, so a missing device is reported
                 ' before any file is created. The timer is already running at this point, so the
                 ' failure path stops it.
@@ -627,9 +627,9 @@ Partial Public Class TRaNGen2
                     Exit Sub
                 End If
                 Select Case int32SelectedFileType
-                    Case 1          ' BIN file
+                    Case int32constFileTypeBinary
                         Select Case int32SelectedNumType
-                            Case 0 ' 0 to 255 byte values
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile0000 As Integer
                                 Dim int32InnerLoop0000 As Integer
                                 Dim FileStream0000 As FileStream
@@ -692,9 +692,9 @@ Partial Public Class TRaNGen2
                                     FileStream0000.Close()
                                 Next int32LoopFile0000
                         End Select
-                    Case 0 ' TXT file
+                    Case int32constFileTypeASCII
                         Select Case int32SelectedNumType
-                            Case 0 '1 to 999 text file,  byte values
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile0000 As Integer
                                 Dim int32InnerLoop0000 As Integer
                                 Dim int32LoopRndNum0000 As Integer
@@ -766,7 +766,7 @@ Partial Public Class TRaNGen2
                                     Alea1.Close()
                                     StreamWrite0000.Close()
                                 Next int32LoopFile0000
-                            Case 1          ' 0 to 999
+                            Case int32constNumType32bitInt
                                 Dim int32LoopFile0000 As Integer
                                 Dim int32InnerLoop0000 As Integer
                                 Dim int32LoopNumsInFile() As Integer
@@ -825,7 +825,7 @@ Partial Public Class TRaNGen2
                                     Alea1.Close()
                                     StreamWrite0100.Close()
                                 Next int32LoopFile0000
-                            Case 2          'double values
+                            Case int32constNumTypeFloatDouble
                                 Dim AleaDouble As New System.Random(System.Environment.TickCount)        ' AleaDouble is a timer based seed number
                                 Dim doubleAleaDoubleRndNum As Double
                                 Dim int32LoopFile As Integer
@@ -884,9 +884,9 @@ Partial Public Class TRaNGen2
                                     StreamWrite0200.Close()
                                 Next int32LoopFile
                         End Select
-                    Case 2 ' CSV file
+                    Case int32constFileTypeCSV
                         Select Case int32SelectedNumType
-                            Case 0 '1 to 999
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim int32OuterLoop As Integer
                                 Dim int32InnerLoop As Integer
@@ -940,7 +940,7 @@ Partial Public Class TRaNGen2
                                 Else
                                     progressbarJob.Value = progressbarFile.Value
                                 End If
-                            Case 1          ' 0 to 999
+                            Case int32constNumType32bitInt
                                 Dim int32LoopFile As Integer
                                 Dim int32OuterLoop As Integer
                                 Dim int32InnerLoop As Integer
@@ -991,7 +991,7 @@ Partial Public Class TRaNGen2
                                 Else
                                     progressbarJob.Value = progressbarFile.Value
                                 End If
-                            Case 2          'real number CSV values
+                            Case int32constNumTypeFloatDouble
                                 Dim AleaDouble As New System.Random(System.Environment.TickCount())
                                 Dim AleaDoubleRandomNum As Double
                                 Dim int32LoopFile As Integer
@@ -1050,7 +1050,7 @@ Partial Public Class TRaNGen2
                         End Select
                 End Select
                 Alea1.Close()
-            Case 2      ' TrueRNG
+            Case int32constGeneratorTrueRNG
                 If booleanRegistered = True Then
                     subFindComPorts()
                     ' An empty port name after the search means no device was found.
@@ -1076,9 +1076,9 @@ Partial Public Class TRaNGen2
                     Exit Sub
                 End If
                 Select Case int32SelectedFileType
-                    Case 1          ' BIN file
+                    Case int32constFileTypeBinary
                         Select Case int32SelectedNumType
-                            Case 0          ' 1 to 255
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim FileStream0000 As FileStream
                                 Dim BinaryWrite0000() As Byte
@@ -1157,9 +1157,9 @@ Partial Public Class TRaNGen2
                                     FileStream0000.Close()
                                 Next int32LoopFile
                         End Select
-                    Case 0          ' TXT file
+                    Case int32constFileTypeASCII
                         Select Case int32SelectedNumType
-                            Case 0          ' 1 to 999
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim StreamWrite0000 As StreamWriter
                                 Dim ByteWrite0000() As Byte
@@ -1225,9 +1225,9 @@ Partial Public Class TRaNGen2
                                     StreamWrite0000.Close()
                                 Next int32LoopFile
                         End Select
-                    Case 2          ' CSV file
+                    Case int32constFileTypeCSV
                         Select Case int32SelectedNumType
-                            Case 0          ' 1 to 999
+                            Case int32constNumTypeByte
                                 Dim int32LoopFile As Integer
                                 Dim int32OuterLoop As Integer
                                 Dim int32InnerLoop As Integer

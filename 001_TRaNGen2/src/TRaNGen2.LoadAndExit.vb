@@ -95,16 +95,16 @@ Partial Public Class TRaNGen2
         End If
 
         booleanSkipIndexChange = True ' This prevents the initial loading of the combobox from executing the setup feature
-        comboboxGenType.Items.Add("PRNG Microsoft")
-        comboboxGenType.Items.Add("TRNG Alea I (Araneus)")
-        comboboxGenType.Items.Add("TRNG TrueRNG (ubld.it)")
+        comboboxGenType.Items.Add(stringconstGeneratorPRNGMS)
+        comboboxGenType.Items.Add(stringconstGeneratorTRNGAlea1)
+        comboboxGenType.Items.Add(stringconstGeneratorTrueRNG)
         ' Check settings for generator type saved
         ' Set the combobox at startup
         int32SelectedGenerator = My.Settings.savedGenIndex
 
         ' Index 2 is the TrueRNG entry. The port label is set before the selection below, and
         ' DoEvents repaints the status strip first.
-        If int32SelectedGenerator = 2 Then
+        If int32SelectedGenerator = int32constGeneratorTrueRNG Then
             statuslabelComPort.Text = "COMPORT: " & stringUseThisComPort
             Application.DoEvents()
         End If
@@ -120,20 +120,20 @@ Partial Public Class TRaNGen2
         booleanSkipIndexChange = False
 
         ' File Type combobox
-        comboboxFileType.Items.Add("ASCII  [.ASC]")
-        comboboxFileType.Items.Add("Binary  [.BIN]")
-        comboboxFileType.Items.Add("CSV  [.CSV]")
+        comboboxFileType.Items.Add(stringconstFileTypeASCII)
+        comboboxFileType.Items.Add(stringconstFileTypeBinary)
+        comboboxFileType.Items.Add(stringconstFileTypeCSV)
         ' Set the combobox at start to the saved settings value
         comboboxFileType.SelectedIndex = My.Settings.savedFileTypeIndex
         ' This forces ASCII for now; the saved file type is applied again near the end of this
         ' method.
-        comboboxFileType.SelectedIndex = 0
+        comboboxFileType.SelectedIndex = int32constFileTypeASCII
 
         ' Number Type combobox
         comboboxNumType.Items.Clear()
-        comboboxNumType.Items.Add("Byte") ' Bytes randomly select a number between 0 and 255 inclusive
-        comboboxNumType.Items.Add("32-bit Integer") ' Integers randomly select a number between -2147483648 and 2147483647
-        comboboxNumType.Items.Add("Float Double") ' Doubles randomly select a number between -1.7E+308 and 1.7E+308
+        comboboxNumType.Items.Add(stringconstNumTypeByte) ' Bytes randomly select a number between 0 and 255 inclusive
+        comboboxNumType.Items.Add(stringconstNumType32bitInt) ' Integers randomly select a number between -2147483648 and 2147483647
+        comboboxNumType.Items.Add(stringconstNumTypeFloatDouble) ' Doubles randomly select a number between -1.7E+308 and 1.7E+308
         ' Set the combobox at start to the saved settings value
         comboboxNumType.SelectedIndex = My.Settings.savedNumTypeIndex
 

@@ -120,9 +120,9 @@ Partial Public Class TRaNGen2
     Private Sub CryptraOTPFileSetupToolStripMenuItemAlea_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CryptraOTPFileSetupToolStripMenuItemAlea.Click
         'Setup for making R90U files from the Alea device.
 
-        comboboxGenType.SelectedIndex = 1
+        comboboxGenType.SelectedIndex = int32constGeneratorTRNGAlea1
 
-        int32NumType = 0
+        int32NumType = int32constNumTypeByte
 
         int32LowerRangeMin = 0
         comboboxLowerRange.Text = "0"
@@ -134,14 +134,14 @@ Partial Public Class TRaNGen2
 
         int64QuantityMax = 4294967295
 
-        int32SelectedFileType = 1
-        comboboxFileType.SelectedIndex = 1
+        int32SelectedFileType = int32constFileTypeBinary
+        comboboxFileType.SelectedIndex = int32constFileTypeBinary
         comboboxFileType.BackColor = Color.Yellow
 
         comboboxNumType.Items.Clear()
-        comboboxNumType.Items.Add("Byte")
-        comboboxNumType.SelectedIndex = 0
-        int32SelectedNumType = 1
+        comboboxNumType.Items.Add(stringconstNumTypeByte)
+        comboboxNumType.SelectedIndex = int32constNumTypeByte
+        int32SelectedNumType = int32constNumType32bitInt
 
         int32LowerRangeMin = 0
         comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
@@ -173,9 +173,9 @@ Partial Public Class TRaNGen2
     Private Sub CryptraOTPFileSetupToolStripMenuItemTrueRNG_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CryptraOTPFileSetupToolStripMenuItemTrueRNG.Click
         'Setup for making R90U files from the TrueRNG device.
 
-        comboboxGenType.SelectedIndex = 2
+        comboboxGenType.SelectedIndex = int32constGeneratorTrueRNG
 
-        int32NumType = 0
+        int32NumType = int32constNumTypeByte
 
         int32LowerRangeMin = 0
         comboboxLowerRange.Text = "0"
@@ -187,14 +187,14 @@ Partial Public Class TRaNGen2
 
         int64QuantityMax = 4294967295
 
-        int32SelectedFileType = 1
-        comboboxFileType.SelectedIndex = 1
+        int32SelectedFileType = int32constFileTypeBinary
+        comboboxFileType.SelectedIndex = int32constFileTypeBinary
         comboboxFileType.BackColor = Color.Yellow
 
         comboboxNumType.Items.Clear()
-        comboboxNumType.Items.Add("Byte")
-        comboboxNumType.SelectedIndex = 0
-        int32SelectedNumType = 1
+        comboboxNumType.Items.Add(stringconstNumTypeByte)
+        comboboxNumType.SelectedIndex = int32constNumTypeByte
+        int32SelectedNumType = int32constNumType32bitInt
 
         int32LowerRangeMin = 0
         comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
