@@ -137,9 +137,9 @@ Partial Public Class TRaNGen2
                     If textboxNumOfNums.SelectedText.Length > 0 Then int32NumOfNums = textboxNumOfNums.Text.Trim
                     ' The cap of 2,000,000,000 stays below Int32.MaxValue (2,147,483,647), so the
                     ' count always fits int32NumOfNums.
-                    If int32NumOfNums > 2000000000 Then
-                        MessageBox.Show("Maximum quantity of numbers is: " & 2000000000.ToString, "Maximum exceeded", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        int32NumOfNums = 2000000000
+                    If int32NumOfNums > int32_2BillionBytes Then
+                        MessageBox.Show("Maximum quantity of numbers is: " & int32_2BillionBytes.ToString, "Maximum exceeded", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        int32NumOfNums = int32_2BillionBytes
                     End If
                     comboboxCSVcolumns.Enabled = False
                     labelColumns.Enabled = False
@@ -175,9 +175,9 @@ Partial Public Class TRaNGen2
                     textboxNumOfNums.ReadOnly = False
                     textboxNumOfNums.BackColor = Color.White
                     If textboxNumOfNums.Text.Length > 0 Then int32NumOfNums = textboxNumOfNums.Text.Trim
-                    If int32NumOfNums > 2000000000 Then
-                        MessageBox.Show("Maximum quantity of numbers is: " & 2000000000.ToString, "Maximum exceeded", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        int32NumOfNums = 2000000000
+                    If int32NumOfNums > int32_2BillionBytes Then
+                        MessageBox.Show("Maximum quantity of numbers is: " & int32_2BillionBytes.ToString, "Maximum exceeded", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        int32NumOfNums = int32_2BillionBytes
                     End If
                     textboxFileSequenceNum_LostFocus(sender, e)
                 Case stringconstFileTypeCSV
@@ -236,7 +236,7 @@ Partial Public Class TRaNGen2
                     labelHighRange.Text = "Upper Range" + Environment.NewLine + "(Inclusive)"
                     int32LowerRangeMin = 0                  'set minimum lower range to 0
                     int64UpperRangeMax = 255
-                    int32QuantityMax = 2000000000
+                    int32QuantityMax = int32_2BillionBytes
 
                 Case stringconstNumType32bitInt
                     int32NumType = int32constNumType32bitInt
@@ -247,7 +247,7 @@ Partial Public Class TRaNGen2
                             comboboxLowerRange.BackColor = Color.White
                             ' The default lower bound is -2147483647, one above Integer.MinValue.
                             ' It matches the value comboboxLowerRange_LostFocus clamps to.
-                            comboboxLowerRange.Items.Insert(0, (-2147483647).ToString)
+                            comboboxLowerRange.Items.Insert(0, int32_LowerRangeSmallest.ToString)
                             comboboxLowerRange.SelectedIndex = 0
                             labelLowRange.Text = "Lower Range" & Environment.NewLine & "(Inclusive)"
                             comboboxUpperRange.DropDownStyle = ComboBoxStyle.DropDown
@@ -256,9 +256,9 @@ Partial Public Class TRaNGen2
                             comboboxUpperRange.Items.Insert(0, Integer.MaxValue.ToString)
                             comboboxUpperRange.SelectedIndex = 0
                             labelHighRange.Text = "Upper Range" & Environment.NewLine & "(Inclusive)"
-                            int32LowerRange = -2147483647
+                            int32LowerRange = int32_LowerRangeSmallest
                             int32UpperRange = Integer.MaxValue
-                            int32QuantityMax = 2000000000
+                            int32QuantityMax = int32_2BillionBytes
                         Case int32constGeneratorTRNGAlea1
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                             comboboxLowerRange.Items.Clear()
@@ -269,13 +269,13 @@ Partial Public Class TRaNGen2
                             comboboxUpperRange.DropDownStyle = ComboBoxStyle.DropDownList
                             comboboxUpperRange.Items.Clear()
                             comboboxUpperRange.BackColor = Color.Yellow
-                            comboboxUpperRange.Items.Insert(0, 4294967295L.ToString)
+                            comboboxUpperRange.Items.Insert(0, UInteger.MaxValue.ToString)
                             comboboxUpperRange.SelectedIndex = 0
                             labelHighRange.Text = "Upper Range" & Environment.NewLine & "(Inclusive)"
                             comboboxUpperRange.Text = Integer.MaxValue.ToString
                             ' 4294967295 is 2^32 - 1, the largest unsigned 32-bit value. It is
                             ' held in a Long because it does not fit in Int32.
-                            int64QuantityMax = 4294967295 'largest 32-bit unsigned integer
+                            int64QuantityMax = int64_4Gigabytes 'largest 32-bit unsigned integer
                         Case int32constGeneratorTrueRNG
                             comboboxLowerRange.DropDownStyle = ComboBoxStyle.DropDownList
                             comboboxLowerRange.Items.Clear()
@@ -286,11 +286,11 @@ Partial Public Class TRaNGen2
                             comboboxUpperRange.DropDownStyle = ComboBoxStyle.DropDownList
                             comboboxUpperRange.Items.Clear()
                             comboboxUpperRange.BackColor = Color.Yellow
-                            comboboxUpperRange.Items.Insert(0, 4294967295L.ToString)
+                            comboboxUpperRange.Items.Insert(0, UInteger.MaxValue.ToString)
                             comboboxUpperRange.SelectedIndex = 0
                             labelHighRange.Text = "Upper Range" & Environment.NewLine & "(Inclusive)"
                             comboboxUpperRange.Text = Integer.MaxValue.ToString
-                            int64QuantityMax = 4294967295 'larget 32-bit unsigned integer
+                            int64QuantityMax = int64_4Gigabytes 'larget 32-bit unsigned integer
                     End Select
 
                 Case stringconstNumTypeFloatDouble
@@ -332,11 +332,11 @@ Partial Public Class TRaNGen2
         ' The accepted lower range is -2147483647 to 2147483646. Anything outside it, for example
         ' 3000000000, and text that is not a number, such as a lone "-", reset both the field and
         ' int32LowerRange to -2147483647.
-        If Long.TryParse(comboboxLowerRange.Text, int64LowerRange) AndAlso (int64LowerRange >= -2147483647L And int64LowerRange <= 2147483646L) Then
+        If Long.TryParse(comboboxLowerRange.Text, int64LowerRange) AndAlso (int64LowerRange >= int64_LowerRangeSmallest And int64LowerRange <= int64_LowerRangeBiggest) Then
             int32LowerRange = CInt(comboboxLowerRange.Text)
         Else
-            int32LowerRange = -2147483647
-            comboboxLowerRange.Text = (-2147483647).ToString
+            int32LowerRange = int32_LowerRangeSmallest
+            comboboxLowerRange.Text = int32_LowerRangeSmallest.ToString
         End If
     End Sub
     Private Sub comboboxLowerRange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxLowerRange.SelectedIndexChanged
@@ -347,7 +347,7 @@ Partial Public Class TRaNGen2
     Private Sub comboboxUpperRange_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles comboboxUpperRange.LostFocus
         ' Upper values from -2147483646 to 2147483647 are kept. Anything else, for example
         ' 5000000000 or text that is not a number, is replaced by Integer.MaxValue.
-        If Long.TryParse(comboboxUpperRange.Text, int64UpperRange) AndAlso (int64UpperRange <= 2147483647L And int64UpperRange > -2147483647L) Then
+        If Long.TryParse(comboboxUpperRange.Text, int64UpperRange) AndAlso (int64UpperRange <= int64_UpperRangeBiggest And int64UpperRange > int64_LowerRangeSmallest) Then
             int32UpperRange = CInt(comboboxUpperRange.Text)
         Else
             int32UpperRange = Integer.MaxValue
@@ -357,7 +357,7 @@ Partial Public Class TRaNGen2
     Private Sub comboboxUpperRange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles comboboxUpperRange.SelectedIndexChanged
         ' Values above the Int32 maximum, such as 4294967295 from the 32-bit lists, are kept in
         ' UInt32UpperRange instead, and int32UpperRange keeps its previous value.
-        If CLng(comboboxUpperRange.Text) > 2147483647 Then '"2,147,483,647" int32 max
+        If CLng(comboboxUpperRange.Text) > Integer.MaxValue Then
             UInt32UpperRange = CLng(comboboxUpperRange.Text)
             Exit Sub
         End If
@@ -371,10 +371,10 @@ Partial Public Class TRaNGen2
             ' (2,147,483,647) can be tested before narrowing. Example: 3000000000 shows the
             ' message and is cut to 2000000000.
             int64NumOfNums = textboxNumOfNums.Text
-            If int64NumOfNums > 2000000000 Then
-                MessageBox.Show("Number quantity exceeded maximum of " & 2000000000.ToString("#,##0"), "Quantity exceeded", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                int32NumOfNums = 2000000000
-                textboxNumOfNums.Text = 2000000000.ToString
+            If int64NumOfNums > int32_2BillionBytes Then
+                MessageBox.Show("Number quantity exceeded maximum of " & int32_2BillionBytes.ToString("#,##0"), "Quantity exceeded", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                int32NumOfNums = int32_2BillionBytes
+                textboxNumOfNums.Text = int32_2BillionBytes.ToString
             Else
                 int32NumOfNums = CInt(textboxNumOfNums.Text)
                 ' Writing Text from inside TextChanged raises TextChanged once more. It stops

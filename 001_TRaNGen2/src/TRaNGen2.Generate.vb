@@ -63,9 +63,9 @@ Partial Public Class TRaNGen2
             MessageBox.Show("upper range must be greater than lower range " & int32UpperRange.ToString & "  " & int32LowerRange.ToString)
             ' -2147483647 is one above Integer.MinValue. The 0-to-999 text branch can still
             ' subtract one from it and stay inside the Integer range.
-            int32LowerRange = -2147483647
+            int32LowerRange = int32_LowerRangeSmallest
             int32UpperRange = Integer.MaxValue
-            comboboxLowerRange.Text = (-2147483647).ToString
+            comboboxLowerRange.Text = int32_LowerRangeSmallest.ToString
             comboboxUpperRange.Text = Integer.MaxValue.ToString
             comboboxLowerRange.Focus()
             Exit Sub
@@ -377,7 +377,7 @@ Partial Public Class TRaNGen2
                                     FileStream0000 = New FileStream(stringOutputFileName, FileMode.Create, FileAccess.Write)
                                     ' ReDim 100000 makes 100001 bytes, indices 0 to 100000, which
                                     ' holds a full batch of 100000.
-                                    ReDim BinaryWrite0000(100000)
+                                    ReDim BinaryWrite0000(int32_100ThousandBytes)
                                     int32NumsLooper = int32NumOfNums
                                     While int32NumsLooper > 0
                                         If speedfactor < int32NumsLooper Then             ' should we fill the memory buffer first?
@@ -646,7 +646,7 @@ Partial Public Class TRaNGen2
                                     FileStream0000 = New FileStream(stringOutputFileName, FileMode.Create, FileAccess.Write)
                                     ' Only the first 10000 bytes are filled per pass, because
                                     ' speedfactor is 10000 for this generator.
-                                    ReDim BinaryWrite0000(100000)                               ' create a 100KB buffer
+                                    ReDim BinaryWrite0000(int32_100ThousandBytes)                               ' create a 100KB buffer
                                     int32NumsLooper = int32NumOfNums                            ' Number of file message size preset in int32 NumOfNums integer
                                     While int32NumsLooper > 0                                       ' loop until preset
                                         If speedfactor < int32NumsLooper Then                       ' speedfactor is the buffer size?
@@ -1091,7 +1091,7 @@ Partial Public Class TRaNGen2
                                     stringOutputFileNameNoExt = textboxOutputFilename.Text.Substring(0, textboxOutputFilename.Text.Length - 8)
                                     stringOutputFileName = textboxOutputDirectory.Text & stringOutputFileNameNoExt & stringFileSequenceNum & stringSelectedFileType
                                     FileStream0000 = New FileStream(stringOutputFileName, FileMode.Create, FileAccess.Write)
-                                    ReDim BinaryWrite0000(100000)
+                                    ReDim BinaryWrite0000(int32_100ThousandBytes)
                                     int32ExcessBytes = 0
                                     int32TotalBytesRead = 0
                                     int32BytesToRead = 0
@@ -1173,7 +1173,7 @@ Partial Public Class TRaNGen2
                                     stringOutputFileName = textboxOutputDirectory.Text & stringOutputFileNameNoExt & stringFileSequenceNum & stringSelectedFileType
                                     StreamWrite0000 = New StreamWriter(stringOutputFileName)
                                     Dim intIterator As Integer
-                                    ReDim ByteWrite0000(100000)
+                                    ReDim ByteWrite0000(int32_100ThousandBytes)
                                     int32ExcessBytes = 0
                                     int32TotalBytesRead = 0
                                     int32BytesToRead = 0
@@ -1249,7 +1249,7 @@ Partial Public Class TRaNGen2
                                     ' count runs past the end of the array. So rows × columns plus
                                     ' that overshoot must fit in 300001 bytes. Example: 500 × 500
                                     ' = 250000 leaves 50001 bytes of headroom.
-                                    ReDim CSVbuffer(300000)
+                                    ReDim CSVbuffer(int32_CSVarray)
                                     int32ExcessBytes = 0
                                     int32TotalBytesRead = 0
                                     int32BytesToRead = 0

@@ -132,7 +132,7 @@ Partial Public Class TRaNGen2
 
         textboxBaseFileName.Text = "R90U"
 
-        int64QuantityMax = 4294967295
+        int64QuantityMax = int64_4Gigabytes
 
         int32SelectedFileType = int32constFileTypeBinary
         comboboxFileType.SelectedIndex = int32constFileTypeBinary
@@ -157,7 +157,7 @@ Partial Public Class TRaNGen2
         comboboxUpperRange.Items.Insert(0, int64UpperRangeMax.ToString)
         comboboxUpperRange.SelectedIndex = 0
 
-        int32NumOfNums = 2000000000
+        int32NumOfNums = int32_2BillionBytes
         textboxNumOfNums.Text = CStr(int32NumOfNums)
         textboxNumOfNums.ReadOnly = False
         textboxNumOfNums.BackColor = Color.White
@@ -185,7 +185,7 @@ Partial Public Class TRaNGen2
 
         textboxBaseFileName.Text = "R90U"
 
-        int64QuantityMax = 4294967295
+        int64QuantityMax = int64_4Gigabytes
 
         int32SelectedFileType = int32constFileTypeBinary
         comboboxFileType.SelectedIndex = int32constFileTypeBinary
@@ -210,7 +210,7 @@ Partial Public Class TRaNGen2
         comboboxUpperRange.Items.Insert(0, int64UpperRangeMax.ToString)
         comboboxUpperRange.SelectedIndex = 0
 
-        int32NumOfNums = 2000000000
+        int32NumOfNums = int32_2BillionBytes
         textboxNumOfNums.Text = CStr(int32NumOfNums)
         textboxNumOfNums.ReadOnly = False
         textboxNumOfNums.BackColor = Color.White
