@@ -126,7 +126,6 @@ Partial Public Class TRaNGen2
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
                                 Dim int32LoopRndNum As Integer
-                                Dim int32LoopNumsInFile() As Integer
                                 Dim StreamWrite0000 As StreamWriter
                                 For int32LoopFile = 1 To int32NumOfFiles
                                     ' The range is re-read from the combo boxes for every file,
@@ -155,7 +154,6 @@ Partial Public Class TRaNGen2
                                     ' A StreamWriter given only a path overwrites any existing
                                     ' file of the same name.
                                     StreamWrite0000 = New StreamWriter(stringOutputFileName)
-                                    ReDim int32LoopNumsInFile(100000)
                                     int32NumsLooper = int32NumOfNums
                                     ' Each pass writes at most speedfactor numbers, then updates
                                     ' the bars, pumps messages and checks for Stop. Example:
@@ -230,7 +228,6 @@ Partial Public Class TRaNGen2
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
                                 Dim int32LoopRndNum As Integer
-                                Dim int32LoopNumsInFile() As Integer
                                 Dim StreamWrite0100 As StreamWriter
                                 For int32LoopFile = 1 To int32NumOfFiles
                                     ' The lower bound is taken one lower here, and one is added to
@@ -252,7 +249,6 @@ Partial Public Class TRaNGen2
                                     stringOutputFileNameNoExt = textboxOutputFilename.Text.Substring(0, textboxOutputFilename.Text.Length - 8)
                                     stringOutputFileName = textboxOutputDirectory.Text & stringOutputFileNameNoExt & stringFileSequenceNum & stringSelectedFileType
                                     StreamWrite0100 = New StreamWriter(stringOutputFileName)
-                                    ReDim int32LoopNumsInFile(100000)
                                     int32NumsLooper = int32NumOfNums                      ' set initial loop counter
                                     While int32NumsLooper > 0                             ' controls looping so memory fills only 1/X the time
                                         If speedfactor < int32NumsLooper Then             ' should we fill the memory buffer first?
@@ -303,7 +299,6 @@ Partial Public Class TRaNGen2
                                 Dim doubleMSRndNum As Double
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
-                                Dim int32LoopNumsInFile() As Double '  initialize file index
                                 Dim StreamWrite0200 As StreamWriter
                                 For int32LoopFile = 1 To int32NumOfFiles        'performed for each file
                                     int32FileSequenceNum = CInt(stringFileSequenceNumStart) + int32LoopFile - 1
@@ -312,7 +307,6 @@ Partial Public Class TRaNGen2
                                     stringOutputFileNameNoExt = textboxOutputFilename.Text.Substring(0, textboxOutputFilename.Text.Length - 8)
                                     stringOutputFileName = textboxOutputDirectory.Text & stringOutputFileNameNoExt & stringFileSequenceNum & stringSelectedFileType
                                     StreamWrite0200 = New StreamWriter(stringOutputFileName)
-                                    ReDim int32LoopNumsInFile(100000)
                                     int32NumsLooper = int32NumOfNums                    ' set initail loop counter
                                     While int32NumsLooper > 0             'controls looping so memory fills only 1/X the time (X=speedfactor) it will help to reduce page file swaps
                                         If speedfactor < int32NumsLooper Then             ' should we fill the memory buffer first?
@@ -698,7 +692,6 @@ Partial Public Class TRaNGen2
                                 Dim int32LoopFile0000 As Integer
                                 Dim int32InnerLoop0000 As Integer
                                 Dim int32LoopRndNum0000 As Integer
-                                Dim int32LoopNumsInFile() As Integer
                                 Dim StreamWrite0000 As StreamWriter
                                 For int32LoopFile0000 = 1 To int32NumOfFiles
                                     Alea1.Open()
@@ -708,7 +701,6 @@ Partial Public Class TRaNGen2
                                     stringOutputFileNameNoExt = textboxOutputFilename.Text.Substring(0, textboxOutputFilename.Text.Length - 8)
                                     stringOutputFileName = textboxOutputDirectory.Text & stringOutputFileNameNoExt & stringFileSequenceNum & stringSelectedFileType
                                     StreamWrite0000 = New StreamWriter(stringOutputFileName)
-                                    ReDim int32LoopNumsInFile(100000)
                                     int32NumsLooper = int32NumOfNums
                                     While int32NumsLooper > 0
                                         If speedfactor < int32NumsLooper Then   ' should we fill the memory buffer first?
@@ -769,7 +761,6 @@ Partial Public Class TRaNGen2
                             Case int32constNumType32bitInt
                                 Dim int32LoopFile0000 As Integer
                                 Dim int32InnerLoop0000 As Integer
-                                Dim int32LoopNumsInFile() As Integer
                                 Dim StreamWrite0100 As StreamWriter
                                 For int32LoopFile0000 = 1 To int32NumOfFiles
                                     Alea1.Open()
@@ -779,14 +770,13 @@ Partial Public Class TRaNGen2
                                     stringOutputFileNameNoExt = textboxOutputFilename.Text.Substring(0, textboxOutputFilename.Text.Length - 8)
                                     stringOutputFileName = textboxOutputDirectory.Text & stringOutputFileNameNoExt & stringFileSequenceNum & stringSelectedFileType
                                     StreamWrite0100 = New StreamWriter(stringOutputFileName)
-                                    ReDim int32LoopNumsInFile(100000)
                                     int32NumsLooper = int32NumOfNums                      ' set initial loop counter
                                     While int32NumsLooper > 0                             ' controls looping so memory fills only 1/X the time
                                         If speedfactor < int32NumsLooper Then             ' should we fill the memory buffer first?
                                             For int32InnerLoop0000 = 1 To speedfactor   ' yes
                                                 ' Written as decimal text with no padding.
                                                 int64RandomNumber = Alea1.GetRandomWord()
-                                                StreamWrite0100.Write((int64RandomNumber).ToString & Environment.NewLine)  ' write number to file
+                                                StreamWrite0100.Write(int64RandomNumber.ToString & Environment.NewLine)  ' write number to file
                                             Next int32InnerLoop0000
                                             int32NumsLooper = int32NumsLooper - (int32InnerLoop0000 - 1)                                   ' update the numloop counter
                                             progressbarFile.Value = progressbarFile.Value + (int32InnerLoop0000 - 1)  ' update the progress bars
@@ -796,7 +786,7 @@ Partial Public Class TRaNGen2
                                         Else
                                             For int32InnerLoop0000 = 1 To int32NumsLooper
                                                 int64RandomNumber = Alea1.GetRandomWord()
-                                                StreamWrite0100.Write((int64RandomNumber).ToString & Environment.NewLine)  ' write number to file
+                                                StreamWrite0100.Write(int64RandomNumber.ToString & Environment.NewLine)  ' write number to file
                                             Next int32InnerLoop0000
                                             int32NumsLooper = int32NumsLooper - (int32InnerLoop0000 - 1)                                   ' update the numloop counter
                                             progressbarFile.Value = progressbarFile.Value + (int32InnerLoop0000 - 1)  ' update the progress bars
@@ -826,7 +816,6 @@ Partial Public Class TRaNGen2
                                     StreamWrite0100.Close()
                                 Next int32LoopFile0000
                             Case int32constNumTypeFloatDouble
-                                Dim AleaDouble As New System.Random(System.Environment.TickCount)        ' AleaDouble is a timer based seed number
                                 Dim doubleAleaDoubleRndNum As Double
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer
@@ -992,7 +981,6 @@ Partial Public Class TRaNGen2
                                     progressbarJob.Value = progressbarFile.Value
                                 End If
                             Case int32constNumTypeFloatDouble
-                                Dim AleaDouble As New System.Random(System.Environment.TickCount())
                                 Dim AleaDoubleRandomNum As Double
                                 Dim int32LoopFile As Integer
                                 Dim int32InnerLoop As Integer

@@ -89,8 +89,7 @@ Partial Public Class TRaNGen2
     End Sub
 
     Private Sub subCheckForUpdates(ByVal sender As Object, ByVal e As EventArgs) Handles UpdatesMenuItem.Click
-        Dim tempDirectory As String = System.IO.Path.GetTempPath.ToString
-        Dim sourceDirectory As String = System.IO.Path.GetTempPath.ToString
+        Dim tempDirectory As String = System.IO.Path.GetTempPath
 
 
         'Start the check for updates process.
@@ -98,7 +97,7 @@ Partial Public Class TRaNGen2
         Me.Refresh()
         Me.Cursor = Cursors.WaitCursor
 
-        Call subCheckForNewVersion(stringTrangen2CurrentVersion, stringTrangen2SetupURL, stringTrangen2VersionInfoURL, sourceDirectory & "TVI.txt", tempDirectory)
+        Call subCheckForNewVersion(stringTrangen2CurrentVersion, stringTrangen2SetupURL, stringTrangen2VersionInfoURL, tempDirectory & "TVI.txt", tempDirectory)
 
         Me.Cursor = Cursors.Default
 
@@ -233,8 +232,6 @@ Partial Public Class TRaNGen2
 
         Dim deviceName As String
 
-        Dim portNames As String = ""
-
         comboboxPorts.Items.Clear()
 
         Try
@@ -303,22 +300,12 @@ Partial Public Class TRaNGen2
     End Sub
 
     Private Sub OnTimedEvent(ByVal source As Object, ByVal e As ElapsedEventArgs)
-        Dim timeSinceStart As TimeSpan
-        Dim timeNow As DateTime
-        timeNow = System.DateTime.Now
-        timeSinceStart = timeNow.Subtract(mDate)
+        Dim timeSinceStart As TimeSpan = System.DateTime.Now.Subtract(mDate)
         statuslabelET.Text = String.Format("ET: {0:00}:{1:00}:{2:00}:{3:00}", timeSinceStart.Days, timeSinceStart.Hours, timeSinceStart.Minutes, timeSinceStart.Seconds)
     End Sub
     Private Sub subFindComPorts()
-        Dim comPortToFind As New Dictionary(Of String, String)
-        Dim comPortsPresent As New Dictionary(Of String, String)
         Dim comPort As String
-        Dim deviceName As String
-        Dim portNames As String = ""
         Dim isFound As Boolean = False
-
-        Dim myDevice As String = ""
-
 
         Try
             Dim searcher As New ManagementObjectSearcher(
@@ -328,9 +315,7 @@ Partial Public Class TRaNGen2
 
                 Dim nameValue As Object = queryObj("Name")
                 If nameValue.ToString.Contains("RNG") Then
-                    myDevice = nameValue.ToString
                     isFound = True
-                    deviceName = nameValue.ToString
                     comPort = nameValue.ToString.Substring((nameValue.ToString.IndexOf("(COM") + 4))
                     comPort = comPort.TrimEnd(")"c)
                     stringUseThisComPort = "COM" & comPort

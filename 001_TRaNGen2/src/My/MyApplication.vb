@@ -51,7 +51,6 @@ Namespace My
             '*  Statically load library from resource
             '*
             If New AssemblyName(args.Name).Name <> "ProgressBars" Then Return Nothing
-            Dim a2 As Assembly
             Dim resource As String = "TRaNGen2.ProgressBars.dll"
             Dim thisExe As Assembly = System.Reflection.Assembly.GetExecutingAssembly()
             Dim bytes() As Byte
@@ -61,9 +60,7 @@ Namespace My
             ReDim bytes(CInt(file.Length - 1))
             file.Read(bytes, 0, bytes.Length)
             file.Close()
-            a2 = System.Reflection.Assembly.Load(bytes)
-
-            Return a2
+            Return System.Reflection.Assembly.Load(bytes)
 
         End Function
 
