@@ -30,7 +30,7 @@ namespace AleaLib {
             // The Guid constructor accepts only an array of exactly 16 bytes.
             g = new global::System.Guid(bytes);
             m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            this.m_ConnectionPoint = ((global::System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             // The subscriber list is created only here, so it stays null until Init runs.
             this.m_aEventSinkHelpers = new global::System.Collections.ArrayList();
         }
