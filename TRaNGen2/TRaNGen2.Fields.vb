@@ -333,7 +333,7 @@ Partial Public Class TRaNGen2
         ' 3000000000, and text that is not a number, such as a lone "-", reset both the field and
         ' int32LowerRange to -2147483647.
         If Long.TryParse(comboboxLowerRange.Text, int64LowerRange) AndAlso (int64LowerRange >= int64_LowerRangeSmallest And int64LowerRange <= int64_LowerRangeBiggest) Then
-            int32LowerRange = CInt(comboboxLowerRange.Text)
+            int32LowerRange = CInt(int64LowerRange)
         Else
             int32LowerRange = int32_LowerRangeSmallest
             comboboxLowerRange.Text = int32_LowerRangeSmallest.ToString
@@ -348,7 +348,7 @@ Partial Public Class TRaNGen2
         ' Upper values from -2147483646 to 2147483647 are kept. Anything else, for example
         ' 5000000000 or text that is not a number, is replaced by Integer.MaxValue.
         If Long.TryParse(comboboxUpperRange.Text, int64UpperRange) AndAlso (int64UpperRange <= int64_UpperRangeBiggest And int64UpperRange > int64_LowerRangeSmallest) Then
-            int32UpperRange = CInt(comboboxUpperRange.Text)
+            int32UpperRange = CInt(int64UpperRange)
         Else
             int32UpperRange = Integer.MaxValue
             comboboxUpperRange.Text = Integer.MaxValue.ToString
